@@ -636,7 +636,7 @@ Module Common
     Friend Function GetEmbeddedIcon(filename As String) As Icon
         ' Manifest resource names carry the "NextAction." prefix. An unknown name gives Nothing
         ' from GetManifestResourceStream, which the Icon constructor cannot use.
-        Dim strm As System.IO.Stream = Assembly.GetEntryAssembly.GetManifestResourceStream("NextAction." & filename)
+        Dim strm As System.IO.Stream = Assembly.GetExecutingAssembly.GetManifestResourceStream("NextAction." & filename)
         Dim ico As New Icon(strm)
         Return ico
     End Function
@@ -644,7 +644,7 @@ Module Common
 
     Friend Function GetEmbeddedRTFStream(fileName As String) As Stream
         ' Returns Nothing for an unknown name, so callers must check before reading.
-        Dim result As Stream = Assembly.GetEntryAssembly.GetManifestResourceStream("NextAction." & fileName)
+        Dim result As Stream = Assembly.GetExecutingAssembly.GetManifestResourceStream("NextAction." & fileName)
         Return result
     End Function
 #End Region
