@@ -20,11 +20,12 @@ Public Class MyTextBox : Inherits TextBox
         End If
     End Sub
 
-    Private Sub Undo()
+    Public Sub Undo()
         If undoStack.Count > 0 Then
             UndoInProgress = True
-            redoStack.Push(Text)
-            Text = undoStack.Pop()
+            ' The top of the undo stack is the text shown now, so the text below it comes back.
+            redoStack.Push(undoStack.Pop())
+            Text = If(undoStack.Count > 0, undoStack.Peek(), "")
             System.Windows.Forms.Application.DoEvents()
             UndoInProgress = False
         End If
@@ -103,9 +104,10 @@ Public Class MyTextBox : Inherits TextBox
         ElseIf SelStart <> 0 Then
             SelStart = TextLength - SelStart
         End If
-        FoundNonSpace = True
+        ' With no carriage return before the cursor there is nothing to walk back over.
+        FoundNonSpace = SelStart > 0
         While FoundNonSpace = True
-            If SelStart <= 0 Then
+            If SelStart < 0 Then
                 SelStart = 0
                 FoundNonSpace = False
                 Exit While
