@@ -71,7 +71,8 @@ Public Class frmMain
         Return True
     End Function
 
-    Private Sub txtMain_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMain.KeyDown, txtMain.MouseDown
+    Private Sub txtMain_ClearDefaultText(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMain.KeyDown, txtMain.MouseDown
+        ' The placeholder goes away once the user clicks or types in the box.
         If txtMain.Text = Common.defaultText Then txtMain.Text = ""
     End Sub
 
@@ -85,7 +86,6 @@ Public Class frmMain
         Else
             Exit Sub
         End If
-        e.Handled = True
         e.SuppressKeyPress = True
     End Sub
 
