@@ -57,7 +57,6 @@ Public Class MainWindowTests
         Dim folder As String = SettingsTests.NewFolder()
         Dim main As frmMain = Start(folder, "a" & vbCrLf & "b", New clsSettings With {.OutOfTheWay = False})
 
-        main.txtMain.Select(0, 0)
         main.mnuDone.PerformClick()
         main.txtMain.AppendText("x")
         main.txtMain.AppendText("y")
