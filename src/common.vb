@@ -541,8 +541,8 @@ Module Common
     Public Const WNDNOTOPMOST As Integer = -2
 
     <DllImport("user32.dll", SetLastError:=True)>
-    Function SetWindowPos(ByVal hwnd As IntPtr, ByVal hWndInsertAfter As Long, ByVal x As Long, ByVal y As _
-                                Long, ByVal cx As Long, ByVal cy As Long, ByVal wFlags As Long) As Long
+    Function SetWindowPos(ByVal hwnd As IntPtr, ByVal hWndInsertAfter As IntPtr, ByVal x As Int32, ByVal y As _
+                                Int32, ByVal cx As Int32, ByVal cy As Int32, ByVal wFlags As Int32) As Boolean
     End Function
 
     <DllImport("user32", EntryPoint:="RegisterHotKey", ExactSpelling:=True, SetLastError:=True)>

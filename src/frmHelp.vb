@@ -18,8 +18,8 @@ Public Class frmHelp
         MyBase.new()
         InitializeComponent()
         Icon = Common.GetEmbeddedIcon("Customize.ico")
-        ' quote all backslashes so they survive as literal text inside the RTF
-        m_Path = path.Replace("\", "\\")
+        ' quote all backslashes and braces so they survive as literal text inside the RTF
+        m_Path = path.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}")
     End Sub
 
     '-------------------------------------------------------------------------------
@@ -38,7 +38,9 @@ Public Class frmHelp
 
     Private Sub frmHelp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Load the embedded resource stream into the rich text box
-        RichTextBox1.LoadFile(Common.GetEmbeddedRTFStream("NextAction.rtf"), RichTextBoxStreamType.RichText)
+        Using rtf As Stream = Common.GetEmbeddedRTFStream("NextAction.rtf")
+            RichTextBox1.LoadFile(rtf, RichTextBoxStreamType.RichText)
+        End Using
         ' This must follow LoadFile. The Rtf text escapes braces, so a {m_Path} placeholder in the
         ' help document reads \{m_Path\} here; C:\Data goes in as C:\\Data and shows as C:\Data.
         RichTextBox1.Rtf = RichTextBox1.Rtf.Replace("\{m_Path\}", m_Path)

@@ -7,7 +7,6 @@ int RegisterHotKey(void *hwnd, int id, unsigned int modifiers, unsigned int vkey
 
 int UnregisterHotKey(int hwnd, int id) { return 1; }
 
-long long SetWindowPos(void *hwnd, long long insertAfter, long long x, long long y, long long cx,
-                       long long cy, long long flags) { return 1; }
+int SetWindowPos(void *hwnd, void *insertAfter, int x, int y, int cx, int cy, unsigned int flags) { return 1; }
 
 int SetForegroundWindow(void *hwnd) { return 1; }
