@@ -64,8 +64,6 @@ Public Class MyTextBox : Inherits TextBox
         Dim SelLength As Integer = SelectionLength
 
         Dim TextLength As Integer = Text.Length
-        Dim i As Integer
-        i = TextLength
 
         'This part finds the end of the current paragraph
         Dim EndIndex As Integer
@@ -73,7 +71,7 @@ Public Class MyTextBox : Inherits TextBox
         ' with the cursor at 0, the end is 4.
         EndIndex = Text.IndexOf(vbLf, SelStart + SelLength)
         If EndIndex = -1 Then
-            EndIndex = i
+            EndIndex = TextLength
         Else
             EndIndex = EndIndex + 1
         End If

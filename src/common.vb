@@ -579,8 +579,6 @@ Module Common
         Dim txtr As FileStream
         Dim xmlText As XmlTextReader
 
-        Dim obj As Object = Nothing
-
         serializer = New XmlSerializer(type)
 
         ' Opening the file and building the reader happen outside the Try, so a missing or locked
@@ -592,8 +590,7 @@ Module Common
         xmlText.XmlResolver = Nothing
 
         Try
-            obj = serializer.Deserialize(xmlText)
-            Return obj
+            Return serializer.Deserialize(xmlText)
         Catch ex As Exception
             Log.WriteLine("Error while loading:" & ex.ToString)
             Return Nothing
@@ -637,15 +634,13 @@ Module Common
         ' Manifest resource names carry the "NextAction." prefix. An unknown name gives Nothing
         ' from GetManifestResourceStream, which the Icon constructor cannot use.
         Dim strm As System.IO.Stream = Assembly.GetExecutingAssembly.GetManifestResourceStream("NextAction." & filename)
-        Dim ico As New Icon(strm)
-        Return ico
+        Return New Icon(strm)
     End Function
 
 
     Friend Function GetEmbeddedRTFStream(fileName As String) As Stream
         ' Returns Nothing for an unknown name, so callers must check before reading.
-        Dim result As Stream = Assembly.GetExecutingAssembly.GetManifestResourceStream("NextAction." & fileName)
-        Return result
+        Return Assembly.GetExecutingAssembly.GetManifestResourceStream("NextAction." & fileName)
     End Function
 #End Region
 

@@ -24,8 +24,7 @@ Public Class frmAbout
         ' Requires the assembly to carry an AssemblyCopyrightAttribute; without one, attributes is
         ' empty and this index throws.
         Dim attribute As AssemblyCopyrightAttribute = DirectCast(attributes(0), AssemblyCopyrightAttribute)
-        Dim strCopyright As String = attribute.Copyright.ToString()
-        lblCopyright.Text = lblCopyright.Text & strCopyright & ControlChars.NewLine & "for SolbeVia"
+        lblCopyright.Text = lblCopyright.Text & attribute.Copyright & ControlChars.NewLine & "for SolbeVia"
 
         lblVersion.Text = lblVersion.Text & " " & m_Settings.Version
         lblProductName.Text = Application.ProductName
