@@ -537,8 +537,8 @@ Module Common
     Public Const SWP_NOMOVE As Int32 = &H2
     Public Const SWP_NOSIZE As Int32 = &H1
     Public Const SWP_SHOWWINDOW As Int32 = &H40
-    Public Const WNDTOPMOST As Integer = -1
-    Public Const WNDNOTOPMOST As Integer = -2
+    Public Const HWND_TOPMOST As Integer = -1
+    Public Const HWND_NOTOPMOST As Integer = -2
 
     <DllImport("user32.dll", SetLastError:=True)>
     Function SetWindowPos(ByVal hwnd As IntPtr, ByVal hWndInsertAfter As IntPtr, ByVal x As Int32, ByVal y As _

@@ -40,7 +40,7 @@ Public Class frmMain
         If m_Settings.Location.HasValue Then Location = m_Settings.Location.Value
         ShowInTaskbar = m_Settings.ShowInTaskBar
         Opacity = m_Settings.TransparencyPercent
-        Common.SetWindowPos(Handle, If(m_Settings.AlwaysOnTop, Common.WNDTOPMOST, Common.WNDNOTOPMOST), 0, 0, 0, 0, Common.SWP_NOMOVE Or Common.SWP_NOSIZE)
+        Common.SetWindowPos(Handle, If(m_Settings.AlwaysOnTop, Common.HWND_TOPMOST, Common.HWND_NOTOPMOST), 0, 0, 0, 0, Common.SWP_NOMOVE Or Common.SWP_NOSIZE)
 
         If File.Exists(m_Settings.FileName) Then txtMain.Text = File.ReadAllText(m_Settings.FileName)
         If txtMain.Text = "" Then txtMain.Text = Common.defaultText
